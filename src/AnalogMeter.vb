@@ -85,4 +85,7 @@ Partial Public Class AnalogMeter
    End Sub
 
 #End Region
+
+   Private Sub DrawLine(ByVal Value As Single, ByVal g As Graphics)
+   End Sub
 End Class

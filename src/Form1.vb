@@ -55,6 +55,7 @@ Public Class Form1
     Timer1.Start()
     Timer2.Interval = 100
     Timer2.Start()
+    Timer_InitialAutoSet.Start()
 
     '-----------------------
     EventsAreEnabled = True

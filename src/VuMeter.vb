@@ -45,6 +45,9 @@ Class VuMeter
         Return br
     End Function
 
+    Friend Sub Draw(ByVal pbox As PictureBox, ByVal Value As Double, ByVal MinValue As Double, ByVal UseDecibel As Boolean, ByVal MinDecibel As Double, ByVal ColorType As Integer, ByVal ShowText As Boolean, ByVal Text As String, ByVal TextHeight As Single, ByVal BarHeight As Single)
+    End Sub
+
     'Convert method
     Private Function VoltToDecibel(ByRef v As Double) As Double
         ' This computes 20 * log10(v). A v of 1 gives 0 dB and 0.5 gives about -6 dB. A v of 0

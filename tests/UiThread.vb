@@ -1,0 +1,62 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the tests' Windows Forms work on one thread, where the program's forms and timers live,
+''' and pumps its messages while a test waits.
+''' </summary>
+Module UiThread
+  Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+  Private ReadOnly Thread As Threading.Thread = StartThread()
+
+  Private Function StartThread() As Threading.Thread
+    Dim t As New Threading.Thread(Sub()
+                                    For Each job In Work.GetConsumingEnumerable()
+                                      job()
+                                    Next
+                                  End Sub)
+    t.IsBackground = True
+    t.SetApartmentState(Threading.ApartmentState.STA)
+    t.Start()
+    Return t
+  End Function
+
+  ''' <summary>
+  ''' Runs the test body on the forms' thread, and rethrows its failure here.
+  ''' </summary>
+  Sub Run(ByVal body As Action)
+    Dim failure As Exception = Nothing
+    Using done As New Threading.ManualResetEvent(False)
+      Work.Add(Sub()
+                 Try
+                   body()
+                 Catch ex As Exception
+                   failure = ex
+                 End Try
+                 done.Set()
+               End Sub)
+      done.WaitOne()
+    End Using
+    If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+  End Sub
+
+  ''' <summary>
+  ''' Lets the forms' timers and events run for the given time.
+  ''' </summary>
+  Sub Pump(ByVal Millisec As Integer)
+    Dim clock As Stopwatch = Stopwatch.StartNew()
+    While clock.ElapsedMilliseconds < Millisec
+      Application.DoEvents()
+      Threading.Thread.Sleep(5)
+    End While
+  End Sub
+
+  ''' <summary>
+  ''' The main window, as the program opens it.
+  ''' </summary>
+  Function MainForm() As ValviNex.Form1
+    Dim frm As ValviNex.Form1 = ValviNex.My.MyProject.Forms.Form1
+    If Not frm.Visible Then frm.Show()
+    Pump(200)
+    Return frm
+  End Function
+End Module
