@@ -139,8 +139,8 @@ Module Globals
       n += 1
       file = name & "_" & n & ".png"
     End While
-    Using bmp As New Bitmap(frm.Width, frm.Height)
-      frm.DrawToBitmap(bmp, New Rectangle(0, 0, frm.Width, frm.Height))
+    Using bmp As New Bitmap(frm.Width, frm.Height), g As Graphics = Graphics.FromImage(bmp)
+      g.CopyFromScreen(frm.Location, Point.Empty, frm.Size)
       bmp.Save(file, Imaging.ImageFormat.Png)
     End Using
     MessageBox.Show("Image saved as" & vbNewLine & file, AppTitleAndVersion(""))

@@ -51,6 +51,24 @@ Module UiThread
   End Sub
 
   ''' <summary>
+  ''' Runs the body while the modal dialogs that it opens (message boxes) are closed unanswered.
+  ''' </summary>
+  Sub CloseDialogs(ByVal body As Action)
+    Dim closer As New Timer With {.Interval = 300}
+    AddHandler closer.Tick, Sub()
+                              For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                If frm.Modal Then frm.Close()
+                              Next
+                            End Sub
+    closer.Start()
+    Try
+      body()
+    Finally
+      closer.Stop()
+    End Try
+  End Sub
+
+  ''' <summary>
   ''' The main window, as the program opens it.
   ''' </summary>
   Function MainForm() As ValviNex.Form1
