@@ -108,6 +108,8 @@ Module Globals
   Private StatusTime As New ToolStripStatusLabel
 
   Friend Sub SetStatusStripControls(ByVal strip As StatusStrip)
+    ' The form's colour in place of the designer's Transparent, which Mono paints black.
+    strip.BackColor = strip.Parent.BackColor
     strip.Items.AddRange(New ToolStripItem() {StatusFileName, StatusTime})
   End Sub
 
