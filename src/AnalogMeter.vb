@@ -86,6 +86,37 @@ Partial Public Class AnalogMeter
 
 #End Region
 
+   ''' <summary>
+   ''' Writes the TA and the session time on their patches, then draws the needle for Value
+   ''' (-45..75, 0 upright, positive to the right, 0.6 degrees a unit) with its shadows. While
+   ''' RingingCounter > 0 the needle swings about Value, one step of 1.2 degrees smaller at each
+   ''' swing; RingingType 1 (FAST) drops two steps a swing, so it settles in about half the time.
+   ''' </summary>
    Private Sub DrawLine(ByVal Value As Single, ByVal g As Graphics)
+      ' The patches lie above y = 182, where DrawMeter's band would fade them.
+      Using patch As New SolidBrush(scaleBackColor)
+         g.FillRectangle(patch, 8, 148, 104, 30)
+         g.FillRectangle(patch, ClientSize.Width - 90, 148, 82, 30)
+      End Using
+      g.DrawString("TA " & TaValue.ToString("0.00", GCI), textFont2, textBrush2, 10, 151)
+      g.DrawString(TimeString, textFont1, textBrush1, ClientSize.Width - 84, 155)
+
+      ' angle2 is the swing's phase. Each paint moves it on by 30 degrees, so a swing to one side
+      ' takes 6 paints, about 0.1 s at Timer1's 16 ms.
+      If RingingCounter > 0 Then
+         Dim halfSwing As Double = Math.Floor(angle2 / Math.PI)
+         angle2 += 30 * Krad
+         If Math.Floor(angle2 / Math.PI) > halfSwing Then RingingCounter -= If(RingingType = 1, 2, 1)
+         If angle2 >= 2 * Math.PI Then angle2 -= CSng(2 * Math.PI)
+         If RingingCounter <= 0 Then RingingCounter = 0 : angle2 = 0
+      End If
+      angle1 = (Value * 0.6F + RingingCounter * 1.2F * CSng(Math.Sin(angle2))) * Krad
+
+      ' The pivot is 90 px below the face's bottom centre; the shadows fall to the lower right.
+      Dim pivot As New PointF(ClientSize.Width / 2.0F, ClientSize.Height + 90)
+      Dim tip As New PointF(pivot.X + 270 * CSng(Math.Sin(angle1)), pivot.Y - 270 * CSng(Math.Cos(angle1)))
+      g.DrawLine(indicatorShadowBluePen, pivot.X + 7, pivot.Y, tip.X + 7, tip.Y + 4)
+      g.DrawLine(indicatorShadowPen, pivot.X + 4, pivot.Y, tip.X + 4, tip.Y + 2)
+      g.DrawLine(indicatorPen, pivot, tip)
    End Sub
 End Class
