@@ -15,7 +15,7 @@ Public Class SessionTests
                    Assert.InRange(entries, 9, 12)
                    Assert.Equal(entries, DataArray1.GetNumEntries)
                    Assert.Equal(1, Enumerable.Range(0, entries).Count(Function(i) DataArray1.GetElement(i).Marker = 2))
-                   Assert.Equal(OutputValue, DataArray1.GetElement(entries - 1).SignalValue)
+                   Assert.Equal(TaValue, DataArray1.GetElement(entries - 1).TaValue)
                    Assert.Equal("Data file not saved", LastDataFile)
                    Assert.True(UnsavedData)
                    UnsavedData = False
