@@ -203,10 +203,10 @@ Public Class Form1
 
   Private Sub ToolStripButton_EditNotes_Click(sender As Object, e As EventArgs) Handles ToolStripButton_EditNotes.Click
     Dim txtpath As String
-    ' An unsaved session keeps its notes in Temp.rtf. Saved sessions use an .rtf file beside the
+    ' An unsaved session keeps its notes in temp.rtf. Saved sessions use an .rtf file beside the
     ' data file.
     If LastDataFile = "" Or LastDataFile.ToLower.Contains("not saved") Then
-      txtpath = Application.StartupPath & "\DataFiles\Temp.rtf"
+      txtpath = Application.StartupPath & "\DataFiles\temp.rtf"
     Else
       txtpath = System.IO.Path.ChangeExtension(LastDataFile, ".rtf")
     End If
@@ -617,7 +617,7 @@ Public Class Form1
       StartRecord()
       SignalReaderStart()
 
-      ' The "not saved" text routes notes to Temp.rtf. The playback paths derived from it are
+      ' The "not saved" text routes notes to temp.rtf. The playback paths derived from it are
       ' relative names, so playback normally falls back to the temp audio files.
       LastDataFile = "Data file not saved"
       StatusStrip_ShowFileName(LastDataFile)
@@ -653,9 +653,9 @@ Public Class Form1
       ' The lookup order is the data file's MP3, the temp MP3, the data file's WAV, then the temp
       ' WAV. If none exists, PlayingAudio is reset so the next click tries again.
       Dim wavfile As String = Path.ChangeExtension(LastDataFile, ".mp3")
-      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\Temp.mp3"
+      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\temp.mp3"
       If Not File.Exists(wavfile) Then wavfile = Path.ChangeExtension(LastDataFile, ".wav")
-      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\Temp.wav"
+      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\temp.wav"
       If File.Exists(wavfile) Then
         btn_PlayAudio.Text = "Stop"
         btn_PlayAudio.BackColor = Color.FromArgb(255, 230, 0)
