@@ -214,7 +214,12 @@ Public Class Form1
       ' An empty file is created first so Process.Start has an existing file to open.
       System.IO.File.Create(txtpath).Close()
     End If
-    Process.Start(txtpath)
+    ' Mono does not hand a document to the system's opener by itself.
+    If Environment.OSVersion.Platform = PlatformID.Unix Then
+      Process.Start("xdg-open", """" & txtpath.Replace("\"c, "/"c) & """")
+    Else
+      Process.Start(txtpath)
+    End If
   End Sub
 
   Private Sub ToolStripButton_About_Click(sender As Object, e As EventArgs) Handles ToolStripButton_About.Click

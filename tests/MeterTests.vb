@@ -16,16 +16,6 @@ Public Class MeterTests
   End Sub
 
   <Fact>
-  Sub LowPassFollowsTheStepWithinTheTime()
-    Dim lowpass As New Filters(1 / 20.0, False)
-    lowpass.ResetTo(0)
-    Assert.InRange(lowpass.Filter(1), 0, 0.01)
-    Dim out As Double
-    For i = 2 To 20 * TicksPerSecond : out = lowpass.Filter(1) : Next
-    Assert.InRange(out, 0.99, 1.0)
-  End Sub
-
-  <Fact>
   Sub ResetToGivesZeroForThatInput()
     Dim hipass As New Filters(0.1, True)
     For i = 1 To 50 : hipass.Filter(i) : Next

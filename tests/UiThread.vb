@@ -69,12 +69,16 @@ Module UiThread
   End Sub
 
   ''' <summary>
-  ''' The main window, as the program opens it.
+  ''' The main window, as the program opens it, once the start's autoset (TaValue 6.49 and a set
+  ''' every 100 ms for about 5 s) is over.
   ''' </summary>
   Function MainForm() As ValviNex.Form1
     Dim frm As ValviNex.Form1 = ValviNex.My.MyProject.Forms.Form1
     If Not frm.Visible Then frm.Show()
     Pump(200)
+    While frm.Timer_InitialAutoSet.Enabled
+      Pump(100)
+    End While
     Return frm
   End Function
 End Module
