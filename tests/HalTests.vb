@@ -65,6 +65,35 @@ Public Class HalTests
   End Sub
 
   <Fact>
+  Sub RawAutosetRecentresAndSetTimeDriftsBack()
+    WithTestSlots(Sub(frm)
+                    ' Raw autoset: input 500 to 400 takes the TA from 3.77 to 3.21, at Gain 20 past the
+                    ' right edge, where the needle is set again at 0 (375).
+                    frm.tkbar_SetTime.Value = 1
+                    StepInput(500, 400)
+                    Assert.Equal(375, Slots.ReadSlot_NoNan(SlotOut), 1)
+                    ' Set time 2 s: input 500 to 480 moves the needle right, and it drifts back to 0.
+                    frm.tkbar_SetTime.Value = 2
+                    StepInput(500, 480)
+                    Assert.InRange(Slots.ReadSlot_NoNan(SlotOut), 500, 750)
+                    UiThread.Pump(2500)
+                    Assert.InRange(Slots.ReadSlot_NoNan(SlotOut), 375, 380)
+                  End Sub)
+  End Sub
+
+  ''' <summary>
+  ''' Sets the needle at the first input through the Set slot, then steps to the second.
+  ''' </summary>
+  Private Sub StepInput(ByVal FromValue As Single, ByVal ToValue As Single)
+    Slots.WriteSlot(SlotIn, FromValue)
+    Slots.WriteSlot(SlotSet, 501)
+    UiThread.Pump(100)
+    Slots.WriteSlot(SlotSet, 0)
+    Slots.WriteSlot(SlotIn, ToValue)
+    UiThread.Pump(100)
+  End Sub
+
+  <Fact>
   Sub NaNSlotReadsZero()
     Slots.WriteSlot(SlotIn, Single.NaN)
     Assert.Equal(0, Slots.ReadSlot_NoNan(SlotIn))
