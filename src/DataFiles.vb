@@ -76,6 +76,9 @@ Module DataFiles
     Return If(FileName <> "", FileName, IO.Path.Combine(Application.StartupPath, "ValviNex.ini"))
   End Function
 
+  ''' <summary>
+  ''' Read at start; the DataFiles folder is made here when it is missing.
+  ''' </summary>
   Friend Sub Load_INI(ByVal FileName As String)
     IO.Directory.CreateDirectory(DataFolder())
     If Not IO.File.Exists(IniFile(FileName)) Then Exit Sub
