@@ -49,8 +49,8 @@ Module DataFiles
   ''' An empty name or a file that is not there leaves an empty session.
   ''' </summary>
   Friend Sub LoadDataFrom(ByVal FileName As String)
+    ' Form1_Load has filled the array with no-data, which every index past the entries reads.
     DataArray1.Flush()
-    DataArray1.Fill(999, -999, 0, 0)
     LastDataFile = ""
     If FileName <> "" AndAlso IO.File.Exists(FileName) Then
       For Each line As String In IO.File.ReadAllLines(FileName)

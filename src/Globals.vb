@@ -131,7 +131,7 @@ Module Globals
   ''' <summary>
   ''' Saves a picture of the form as Images\Prefix + date and time + .png beside the program.
   ''' </summary>
-  Friend Function SaveImage(ByVal Prefix As String, ByVal frm As Form) As String
+  Friend Sub SaveImage(ByVal Prefix As String, ByVal frm As Form)
     Dim folder As String = IO.Path.Combine(Application.StartupPath, "Images")
     IO.Directory.CreateDirectory(folder)
     Dim name As String = IO.Path.Combine(folder, Prefix & Now.ToString("yyyy-MM-dd_HH-mm-ss", GCI))
@@ -146,8 +146,7 @@ Module Globals
       bmp.Save(file, Imaging.ImageFormat.Png)
     End Using
     MessageBox.Show("Image saved as" & vbNewLine & file, AppTitleAndVersion(""))
-    Return file
-  End Function
+  End Sub
 
   ''' <summary>
   ''' A 10 ms decaying click. Where no sound device is present nothing is played.
