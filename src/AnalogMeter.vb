@@ -62,7 +62,9 @@ Partial Public Class AnalogMeter
       DrawLine(Value, g)
       ' Filled after the needle, so the translucent band shades the part of the needle below y =
       ' 182.
-      g.FillRectangle(New SolidBrush(cursorsBackColor), 0, 182, Width, Height - 182)
+      Using cursorsBrush As New SolidBrush(cursorsBackColor)
+         g.FillRectangle(cursorsBrush, 0, 182, Width, Height - 182)
+      End Using
    End Sub
 
 #Region "CreateBackground"

@@ -207,6 +207,7 @@ Public Class GraphPaper
         strSize = g.MeasureString(text, textFont)
         g.FillRectangle(hilightBack, wpix - strSize.Width - 3, 3, strSize.Width - 2, strSize.Height - 2)
         g.DrawString(text, textFont, hilightText, wpix - strSize.Width, 2)
+        g.Dispose()
 
         ' Drawing into the Image does not repaint the control by itself.
         pbox.Invalidate()
@@ -287,6 +288,8 @@ Public Class GraphPaper
             x_last = i1
             y_last = y
         Next
+        g.Dispose()
+        blackPen.Dispose()
 
         pbox.Invalidate()
     End Sub
