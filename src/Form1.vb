@@ -63,7 +63,9 @@ Public Class Form1
   '========================================================================================
   '========================================================================================
   Private Sub Form_Closing(sender As Object, e As ComponentModel.CancelEventArgs) Handles Me.FormClosing
-    ' Unsaved data is offered for saving before settings are written and devices are stopped.
+    ' A session still recording is stopped first, so that its audio is saved with it. Unsaved
+    ' data is offered for saving before settings are written and devices are stopped.
+    StopSession()
     If UnsavedData Then AskForSaveData()
     Save_INI("")
     Me.Refresh()
@@ -95,8 +97,9 @@ Public Class Form1
   '========================================================================================
   Private Sub ToolStrip1_Paint(sender As Object, e As PaintEventArgs) Handles ToolStrip1.Paint
     Dim rec As New Rectangle(0, 0, ToolStrip1.Width, ToolStrip1.Height)
-    Dim sfondo As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.White, Color.FromArgb(200, 200, 200), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
-    e.Graphics.FillRectangle(sfondo, rec)
+    Using sfondo As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.White, Color.FromArgb(200, 200, 200), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+      e.Graphics.FillRectangle(sfondo, rec)
+    End Using
   End Sub
 
   Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
@@ -514,11 +517,12 @@ Public Class Form1
       Static oldtempSpeed As Integer = -1
       Dim tempSpeed As Single
       tempSpeed = CInt(Slots.ReadSlot_NoNan(Slot_Speed)) 'from 0 to 1000
-      ' This scales by 0.1, so the slot range 0..1000 gives 1..100 after clamping.
-      tempSpeed *= 0.1F
+      ' Like the other slots it scales by 0.05, so the slot range 0..1000 gives 1..50, the
+      ' trackbar range, after clamping.
+      tempSpeed *= 0.05F
       tempSpeed = CInt(tempSpeed)
       If tempSpeed < 1 Then tempSpeed = 1
-      If tempSpeed > 100 Then tempSpeed = 100
+      If tempSpeed > 50 Then tempSpeed = 50
       If tempSpeed <> oldtempSpeed Then
         oldtempSpeed = CInt(tempSpeed)
         tkbar_Speed.Value = CInt(tempSpeed)
@@ -607,6 +611,12 @@ Public Class Form1
     If RecordingSession Then
       '-----
       If UnsavedData Then AskForSaveData()
+      ' A session left unsaved leaves its temp audio and notes behind, which the new session
+      ' would play and save as its own.
+      If LastDataFile.ToLower.Contains("not saved") Then
+        Audio1.Close()
+        DeleteTempFiles()
+      End If
       '-----
       btn_StartSession.Text = "Stop"
       btn_StartSession.BackColor = Color.FromArgb(255, 230, 0)
@@ -640,6 +650,8 @@ Public Class Form1
     btn_StartSession.Text = "Start session"
     btn_StartSession.BackColor = Color.FromArgb(240, 230, 150)
     btn_StartSession.FlatAppearance.MouseOverBackColor = Color.LightYellow
+    ' Save, load, play and convert stop a recording session here: its audio goes to temp.wav.
+    If RecordingSession Then StopRecord()
     SignalReaderStop()
     RecordingSession = False
   End Sub
@@ -795,10 +807,12 @@ Public Class Form1
   Friend Sub ChangeTempFilesToFinalName(ByVal FinalName As String)
     ' Audio1 is closed first so the recorded file is released before it is renamed.
     Audio1.Close()
-    ' A temp recording means a new session, whose temp files are renamed. Otherwise the files
-    ' beside LastDataFile are copied under the new name.
-    If IO.File.Exists(Application.StartupPath & "\DataFiles\temp.wav") Then
+    ' An unsaved session (as Edit annotations tells it) keeps its audio, converted or not, and its
+    ' notes in the temp files, which are moved to the new name. Otherwise the files beside
+    ' LastDataFile are copied under the new name.
+    If LastDataFile = "" Or LastDataFile.ToLower.Contains("not saved") Then
       ChangeTempFileToFinalName(".wav", FinalName)
+      ChangeTempFileToFinalName(".mp3", FinalName)
       ChangeTempFileToFinalName(".rtf", FinalName)
     Else
       CopyFileToFinalName(".wav", FinalName)
@@ -811,10 +825,8 @@ Public Class Form1
     Dim tempname As String = Application.StartupPath & "\DataFiles\temp" & extension
     If Not IO.File.Exists(tempname) Then Exit Sub
     finalname = System.IO.Path.ChangeExtension(finalname, extension)
-    finalname = System.IO.Path.GetFileName(finalname)
-    ' RenameFile takes only a file name, so the result stays in DataFiles whatever folder
-    ' finalname was in.
-    My.Computer.FileSystem.RenameFile(tempname, finalname)
+    ' The file goes beside the data file, in whatever folder that is, replacing one there.
+    My.Computer.FileSystem.MoveFile(tempname, finalname, True)
   End Sub
 
   Private Sub CopyFileToFinalName(ByVal extension As String, ByVal finalname As String)
@@ -891,8 +903,9 @@ Public Class Form1
       ' Only checked buttons with CheckOnClick get the gold gradient and orange border.
       If btn IsNot Nothing AndAlso btn.CheckOnClick AndAlso btn.Checked Then
         Dim rec As New Rectangle(0, 0, e.Item.Width - 1, e.Item.Height - 1)
-        Dim sfondo As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.Gold, Color.FromArgb(250, 250, 250), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
-        e.Graphics.FillRectangle(sfondo, rec)
+        Using sfondo As New System.Drawing.Drawing2D.LinearGradientBrush(rec, Color.Gold, Color.FromArgb(250, 250, 250), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
+          e.Graphics.FillRectangle(sfondo, rec)
+        End Using
         e.Graphics.DrawRectangle(Pens.Orange, rec)
       Else
         MyBase.OnRenderButtonBackground(e)

@@ -10,7 +10,7 @@ Public Class ControlsTests
                    Try
                      bar.Value = 10
                      changes = 0
-                     bar.Value = 100 ' Timer1 may write 100; Maximum is 50
+                     bar.Value = 100 ' Maximum is 50
                      Assert.Equal(50, bar.Value)
                      bar.Value = 100
                      Assert.Equal(1, changes)

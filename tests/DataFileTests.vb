@@ -3,9 +3,12 @@ Public Class DataFileTests
   Sub SavedSessionLoadsBackWithItsAudioRenamed()
     UiThread.Run(Sub()
                    UiThread.MainForm()
-                   Dim file As String = IO.Path.Combine(DataFolder(), "RoundTrip.txt")
+                   ' A new session's data saved to a folder other than DataFiles.
+                   Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "ValviNexSaved")).FullName
+                   Dim file As String = IO.Path.Combine(folder, "RoundTrip.txt")
                    IO.File.Delete(IO.Path.ChangeExtension(file, ".wav"))
                    IO.File.WriteAllText(IO.Path.Combine(DataFolder(), "temp.wav"), "audio")
+                   LastDataFile = "Data file not saved"
                    DataArray1.Flush()
                    DataArray1.Add(12.5, 3.77, 12, 200)
                    DataArray1.Add(-45, 6.49, 2, 0)
@@ -20,6 +23,12 @@ Public Class DataFileTests
                    Dim first = DataArray1.GetElement(0)
                    Assert.Equal({12.5F, 3.77F, 12, 200}, {first.SignalValue, first.TaValue, first.Marker, first.AudioLevel})
                    Assert.Equal(2, DataArray1.GetElement(1).Marker)
+                   ' A new session whose audio was converted to MP3 keeps it.
+                   IO.File.Delete(IO.Path.Combine(folder, "Converted.mp3"))
+                   IO.File.WriteAllText(IO.Path.Combine(DataFolder(), "temp.mp3"), "audio")
+                   LastDataFile = "Data file not saved"
+                   SaveDataTo(IO.Path.Combine(folder, "Converted.txt"))
+                   Assert.True(IO.File.Exists(IO.Path.Combine(folder, "Converted.mp3")))
                  End Sub)
   End Sub
 

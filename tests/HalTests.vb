@@ -94,6 +94,22 @@ Public Class HalTests
   End Sub
 
   <Fact>
+  Sub SpeedSlotScalesLikeTheOtherSlots()
+    WithTestSlots(Sub(frm)
+                    Dim speed As Integer = frm.tkbar_Speed.Value
+                    Try
+                      frm.txt_SlotSpeed.Text = "993"
+                      Slots.WriteSlot(993, 600)
+                      UiThread.Pump(100)
+                      Assert.Equal(30, frm.tkbar_Speed.Value)
+                    Finally
+                      frm.txt_SlotSpeed.Text = "-1"
+                      frm.tkbar_Speed.Value = speed
+                    End Try
+                  End Sub)
+  End Sub
+
+  <Fact>
   Sub NaNSlotReadsZero()
     Slots.WriteSlot(SlotIn, Single.NaN)
     Assert.Equal(0, Slots.ReadSlot_NoNan(SlotIn))

@@ -3,9 +3,13 @@ Public Class SessionTests
   Sub SessionRecordsAnEntryEvery100msWithItsMarkers()
     UiThread.Run(Sub()
                    Dim frm = UiThread.MainForm()
+                   ' The converted audio of a session left unsaved.
+                   LastDataFile = "Data file not saved"
+                   IO.File.WriteAllText(IO.Path.Combine(DataFolder(), "temp.mp3"), "audio")
                    UnsavedData = False
                    frm.chk_RecordAudio.Checked = False
                    frm.btn_StartSession.PerformClick()
+                   Assert.False(IO.File.Exists(IO.Path.Combine(DataFolder(), "temp.mp3")))
                    UiThread.Pump(550)
                    frm.SetNewMarker(2)
                    UiThread.Pump(500)
@@ -20,6 +24,24 @@ Public Class SessionTests
                    Assert.True(UnsavedData)
                    UnsavedData = False
                    frm.chk_RecordAudio.Checked = True
+                 End Sub)
+  End Sub
+
+  <Fact>
+  Sub SaveDuringASessionStopsItAndKeepsItsAudio()
+    UiThread.Run(Sub()
+                   Dim frm = UiThread.MainForm()
+                   Dim tempWav As String = IO.Path.Combine(DataFolder(), "temp.wav")
+                   IO.File.Delete(tempWav)
+                   UnsavedData = False
+                   frm.chk_RecordAudio.Checked = True
+                   frm.btn_StartSession.PerformClick()
+                   UiThread.Pump(300)
+                   ' The file dialog is closed unanswered.
+                   UiThread.CloseDialogs(Sub() frm.btn_SaveData.PerformClick())
+                   Assert.False(RecordingSession)
+                   Assert.True(IO.File.Exists(tempWav))
+                   UnsavedData = False
                  End Sub)
   End Sub
 
