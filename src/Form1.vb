@@ -313,7 +313,7 @@ Public Class Form1
     TrackAudioPosition_Immediate()
   End Sub
 
-  Private Sub pbox_GraphBpm_MouseWheel(sender As Object, e As MouseEventArgs) Handles pbox_AudioLevel.MouseWheel, pbox_Paper.MouseWheel
+  Private Sub pbox_Paper_MouseWheel(sender As Object, e As MouseEventArgs) Handles pbox_AudioLevel.MouseWheel, pbox_Paper.MouseWheel
     If RecordingSession Then Exit Sub
     ' The delta is negated before scaling. Shift multiplies it by 100, Ctrl by 10, and both
     ' together by 1000.
