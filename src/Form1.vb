@@ -369,22 +369,22 @@ Public Class Form1
   Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
     If Not EventsAreEnabled Then Exit Sub
     '-------------------------------------------
-    Dim calcorg As Single
-    Dim calcorg2 As Single
+    Dim calcTa As Single
+    Dim limitedInput As Single
     '------------------------------- input value
-    calcorg = 0
+    calcTa = 0
     If Slot_Input >= 0 Then
 
       InputValue = Slots.ReadSlot_NoNan(Slot_Input)
-      calcorg2 = InputValue
+      limitedInput = InputValue
       ' Capping at 998 keeps the divisor at 2 or more. 998 gives about 10.98 M ohm, which shows as
       ' INF and about 6.49 on the next line. Input 0 gives 0 ohm and 0.941.
-      If calcorg2 > 998 Then calcorg2 = 998
-      If calcorg2 < 0 Then calcorg2 = 0
+      If limitedInput > 998 Then limitedInput = 998
+      If limitedInput < 0 Then limitedInput = 0
       ' The input is a 0..1000 value. For 500 this gives 22000 * 500 / 500 = 22000 ohm, and the
       ' next line gives 22000 / 43250 * 5.559 + 0.941 ≈ 3.77.
-      ResValue = 22000 * calcorg2 / (1000 - calcorg2)
-      calcorg = (ResValue / (ResValue + 21250) * 5.559F) + 0.941F
+      ResValue = 22000 * limitedInput / (1000 - limitedInput)
+      calcTa = (ResValue / (ResValue + 21250) * 5.559F) + 0.941F
 
       txt_InputValue.Text = InputValue.ToString("0", GCI)
       If ResValue >= 10000000 Then
@@ -398,13 +398,13 @@ Public Class Form1
       Else
         txt_Res.Text = ResValue.ToString("0")
       End If
-      txt_Ta.Text = calcorg.ToString("0.00", GCI)
+      txt_Ta.Text = calcTa.ToString("0.00", GCI)
 
     End If
     '------------------------------- output value
 
     If PlayingAudio = False Then
-      TaValue = calcorg
+      TaValue = calcTa
       If tkbar_SetTime.Value = 0 Then 'change zero only when set
         ' Output grows as TaValue falls below TaZero. TaZero 3.0, TaValue 2.9 and gain 20 give 0.1
         ' * 20 * 20 = 40.
@@ -430,13 +430,13 @@ Public Class Form1
           NewMarker = 10
         End If
       Else 'all the rest
-        Dim calcorg3 As Double
+        Dim filtered As Double
 
         ' The filter is fed -TaValue, which is why every reset calls hipass1.ResetTo(-TaValue).
         ' The filter then starts from the current reading, and the output starts near zero.
-        calcorg3 = -TaValue
-        calcorg3 = hipass1.Filter(calcorg3)
-        OutputValue = CSng(calcorg3) * Gain * 20
+        filtered = -TaValue
+        filtered = hipass1.Filter(filtered)
+        OutputValue = CSng(filtered) * Gain * 20
 
         Dim limit As Double
         If OutputValue > 0 Then limit = (OutputValue) / 75
