@@ -408,9 +408,9 @@ Public Class Form1
       If tkbar_SetTime.Value = 0 Then 'change zero only when set
         ' Output grows as TaValue falls below TaZero. TaZero 3.0, TaValue 2.9 and gain 20 give 0.1
         ' * 20 * 20 = 40.
-        OutputValue = (CSng(TaZero - TaValue) * Gain) * 20
+        OutputValue = (TaZero - TaValue) * Gain * 20
       ElseIf tkbar_SetTime.Value = 1 Then 'this is for autoSet
-        OutputValue = (CSng(TaZero - TaValue) * Gain) * 20 'autoset
+        OutputValue = (TaZero - TaValue) * Gain * 20 'autoset
         ' In raw autoset the needle may move within -45..75. Past either edge, TaZero = TaValue
         ' re-centres it at 0 after the ringing redraws, and NewMarker 10 is set.
         If OutputValue < -45 Or OutputValue > 75 Then
@@ -434,8 +434,7 @@ Public Class Form1
 
         ' The filter is fed -TaValue, which is why every reset calls hipass1.ResetTo(-TaValue).
         ' The filter then starts from the current reading, and the output starts near zero.
-        filtered = -TaValue
-        filtered = hipass1.Filter(filtered)
+        filtered = hipass1.Filter(-TaValue)
         OutputValue = CSng(filtered) * Gain * 20
 
         Dim limit As Double

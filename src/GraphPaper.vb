@@ -187,8 +187,7 @@ Public Class GraphPaper
         Dim text As String
         Dim strSize As SizeF
 
-        text = MillisecToHourMinAndSec(GetTimeMillisec)
-        text = "Session time: " + text
+        text = "Session time: " + MillisecToHourMinAndSec(GetTimeMillisec)
         strSize = g.MeasureString(text, textFont)
         g.FillRectangle(hilightBack, (wpix - strSize.Width) / 2 - 3, 3, strSize.Width - 2, strSize.Height - 2)
         g.DrawString(text, textFont, hilightText, (wpix - strSize.Width) / 2, 2)
@@ -197,9 +196,8 @@ Public Class GraphPaper
         ' This counts up to the sample at the shown session time. For example, 5000 ms gives index
         ' 49.
         TaCounter = DataArray1.CalcTaCounterFromStart(CInt(GetTimeMillisec / 100) - 1)
-        Dim width1 As Integer = 450
         ' Narrow charts use the short label.
-        If wpix > width1 Then
+        If wpix > 450 Then
             text = "TA counter: " + TaCounter.ToString("0.00", GCI)
         Else
             text = "TActr: " + TaCounter.ToString("0.00", GCI)
@@ -225,7 +223,6 @@ Public Class GraphPaper
         Dim i As Integer
         Dim k As Integer
         Dim dpix As Single
-        Dim blackPen As New Pen(Color.FromArgb(0, 0, 0))
         Dim x, x_last As Single
         Dim y, y_last As Single
         hpix = pbox.Image.Height - 1
@@ -289,7 +286,6 @@ Public Class GraphPaper
             y_last = y
         Next
         g.Dispose()
-        blackPen.Dispose()
 
         pbox.Invalidate()
     End Sub
