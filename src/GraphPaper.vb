@@ -75,7 +75,7 @@ Public Class GraphPaper
         ' The first sample index is one full width of xScale samples back from the write index.
         ' Then DeltaTime is turned from ms into samples (ms / 100).
         i1 = DataArray1.GetWriteIndex - wpix * xScale
-        i1 -= CInt(DeltaTime / 2 / 50)
+        i1 -= CInt(DeltaTime / 100)
         ' Snapping to a multiple of xScale keeps each column on the same group of samples while
         ' scrolling.
         i1 = xScale * CInt(i1 / xScale)
@@ -233,7 +233,7 @@ Public Class GraphPaper
         g.Clear(BackColor)
 
         i = DataArray1.GetWriteIndex - wpix * xScale
-        i -= CInt(DeltaTime / 2 / 50)
+        i -= CInt(DeltaTime / 100)
         i = xScale * CInt(i / xScale)
 
         dpix = i / xScale Mod 25
