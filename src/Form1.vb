@@ -668,17 +668,17 @@ Public Class Form1
     If PlayingAudio Then
       ' The lookup order is the data file's MP3, the temp MP3, the data file's WAV, then the temp
       ' WAV. If none exists, PlayingAudio is reset so the next click tries again.
-      Dim wavfile As String = Path.ChangeExtension(LastDataFile, ".mp3")
-      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\temp.mp3"
-      If Not File.Exists(wavfile) Then wavfile = Path.ChangeExtension(LastDataFile, ".wav")
-      If Not File.Exists(wavfile) Then wavfile = Application.StartupPath & "\DataFiles\temp.wav"
-      If File.Exists(wavfile) Then
+      Dim audiofile As String = Path.ChangeExtension(LastDataFile, ".mp3")
+      If Not File.Exists(audiofile) Then audiofile = Application.StartupPath & "\DataFiles\temp.mp3"
+      If Not File.Exists(audiofile) Then audiofile = Path.ChangeExtension(LastDataFile, ".wav")
+      If Not File.Exists(audiofile) Then audiofile = Application.StartupPath & "\DataFiles\temp.wav"
+      If File.Exists(audiofile) Then
         btn_PlayAudio.Text = "Stop"
         btn_PlayAudio.BackColor = Color.FromArgb(255, 230, 0)
         btn_PlayAudio.FlatAppearance.MouseOverBackColor = Color.FromArgb(245, 245, 0)
         ' Stopping the session first keeps recording and playback from running together.
         StopSession()
-        Audio1.OpenFile(wavfile)
+        Audio1.OpenFile(audiofile)
         Audio1.Seek(GraphPaper1.GetTimeMillisec)
         Audio1.Play(0, 0)
       Else
